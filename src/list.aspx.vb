@@ -1,0 +1,4 @@
+Public Class ProjectList
+    Inherits System.Web.UI.Page
+
+End Class
