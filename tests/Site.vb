@@ -69,10 +69,10 @@ Public Class Browser
     Public Property Address As Uri
 
     Public Shared Function SignedInAs(user As String, password As String) As Browser
-        Dim browser As New Browser()
-        browser.Open("Login.aspx")
-        browser.SignIn(user, password)
-        Return browser
+        Dim visitor As New Browser()
+        visitor.Open("Login.aspx")
+        visitor.SignIn(user, password)
+        Return visitor
     End Function
 
     Public Sub SignIn(user As String, password As String)
