@@ -10,10 +10,11 @@ Public Class Site
     Implements IDisposable
     Public Shared ReadOnly Root As String = FindRoot(AppContext.BaseDirectory)
     Public Const Url As String = "http://127.0.0.1:8080/"
+    Private Shared ReadOnly Database As String = Path.Combine(Root, "src", "App_Data", "ArduinoPlayground.db")
     Private ReadOnly Server As Process
 
     Public Sub New()
-        File.Delete(Path.Combine(Root, "src", "App_Data", "ArduinoPlayground.db"))
+        File.Delete(Database)
         Server = Process.Start(New ProcessStartInfo("bash", "start.sh") With {.WorkingDirectory = Root})
         Using client As New HttpClient()
             For i As Integer = 1 To 300
@@ -40,7 +41,7 @@ Public Class Site
     ' The rows that a query of the site's database returns, their columns joined by "|"; values go in as @p0, @p1, ...
     Public Shared Function Rows(sql As String, ParamArray values() As Object) As List(Of String)
         Dim result As New List(Of String)
-        Using cn As New SqliteConnection("Data Source=" & Path.Combine(Root, "src", "App_Data", "ArduinoPlayground.db"))
+        Using cn As New SqliteConnection("Data Source=" & Database)
             cn.Open()
             Dim cmd = cn.CreateCommand()
             cmd.CommandText = sql
@@ -106,7 +107,7 @@ Public Class Browser
         For i As Integer = 0 To fields.Length - 1 Step 2
             values.Add(New KeyValuePair(Of String, String)(fields(i), fields(i + 1)))
         Next
-        Dim content As HttpContent = New FormUrlEncodedContent(values)
+        Dim content As HttpContent
         If Page.Contains("multipart/form-data") Then
             Dim multipart As New MultipartFormDataContent()
             For Each field In values
@@ -114,6 +115,8 @@ Public Class Browser
             Next
             If fileName IsNot Nothing Then multipart.Add(New ByteArrayContent(bytes), fileField, fileName)
             content = multipart
+        Else
+            content = New FormUrlEncodedContent(values)
         End If
         Dim action = WebUtility.HtmlDecode(Regex.Match(Page, "<form method=""post"" action=""([^""]*)""").Groups(1).Value)
         Take(Client.PostAsync(New Uri(Address, action), content).Result)
