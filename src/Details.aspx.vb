@@ -11,17 +11,23 @@ Public Class Detail
         Dim str As String = "SELECT * FROM UserLikes WHERE Author = @f1 and ProjectLike_ID = @f2" 'check whether the user already likes this project
         Dim cmd As New OleDb.OleDbCommand(str, cn)
         cn.Open()
-        cmd.Parameters.AddWithValue("@f1", User.Identity.Name)
-        cmd.Parameters.AddWithValue("@f2", Request.Params("ID"))
-        Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader()
-        If reader.HasRows Then
-            img_Like.Visible = True
-            btn_Like.Visible = False
-        Else
-            img_Like.Visible = False
-            btn_Like.Visible = True
-        End If
-        cn.Close()
+        Try
+            cmd.Parameters.AddWithValue("@f1", User.Identity.Name)
+            cmd.Parameters.AddWithValue("@f2", Request.Params("ID"))
+            Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader()
+            If reader.HasRows Then
+                img_Like.Visible = True
+                btn_Like.Visible = False
+            Else
+                img_Like.Visible = False
+                btn_Like.Visible = True
+            End If
+            reader.Close()
+        Finally
+            cn.Close()
+            cmd.Dispose()
+            cn.Dispose()
+        End Try
     End Sub
 
     Protected Sub btn_AddComment_Click(sender As Object, e As EventArgs) Handles btn_AddComment.Click
@@ -37,11 +43,13 @@ Public Class Detail
 
 
         cnSQl.Open()
-        cmd.ExecuteNonQuery()
-
-        cnSQl.Close()
-        cmd.Dispose()
-        cnSQl.Dispose()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cnSQl.Close()
+            cmd.Dispose()
+            cnSQl.Dispose()
+        End Try
         Response.Redirect("details.aspx?ID=" + Request.QueryString("ID"))
     End Sub
 
@@ -55,8 +63,13 @@ Public Class Detail
         cmd.Parameters.AddWithValue("@f2", Request.Params("ID")) 'get project id
 
         cn.Open() 'open connections
-        cmd.ExecuteNonQuery()
-
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+            cmd.Dispose()
+            cn.Dispose()
+        End Try
 
         Dim AddCmd As String = "INSERT INTO Rating (Rating,Rater,Project_ID) VALUES (@f1,@f2,@f3)"
         Dim cn2 As New OleDb.OleDbConnection(System.Configuration.ConfigurationManager.ConnectionStrings("ArduinoPlaygroundConnectionString").ConnectionString)
@@ -66,11 +79,13 @@ Public Class Detail
         cmd2.Parameters.AddWithValue("@f2", User.Identity.Name)
         cmd2.Parameters.AddWithValue("@f3", Request.Params("ID"))
         cn2.Open() 'open connections
-        cmd2.ExecuteNonQuery()
-
-        cn2.Close() 'close connectins
-        cmd2.Dispose()
-        cn2.Dispose()
+        Try
+            cmd2.ExecuteNonQuery()
+        Finally
+            cn2.Close() 'close connectins
+            cmd2.Dispose()
+            cn2.Dispose()
+        End Try
 
         Response.Redirect("details.aspx?ID=" + Request.QueryString("ID"))
     End Sub
@@ -84,10 +99,13 @@ Public Class Detail
         cmd.Parameters.AddWithValue("@f1", User.Identity.Name)
         cmd.Parameters.AddWithValue("@f2", Request.Params("ID"))
         cn.Open() 'open and close connections
-        cmd.ExecuteNonQuery()
-        cn.Close()
-        cmd.Dispose()
-        cn.Dispose()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cn.Close()
+            cmd.Dispose()
+            cn.Dispose()
+        End Try
     End Sub
 
     Protected Sub btn_catagory_Click(sender As Object, e As EventArgs) Handles btn_catagory.Click
@@ -96,10 +114,14 @@ Public Class Detail
         Dim sqlConn As New OleDb.OleDbConnection(System.Configuration.ConfigurationManager.ConnectionStrings("ArduinoPlaygroundConnectionString").ConnectionString)
         Dim cmd As New OleDb.OleDbCommand(catagory, sqlConn)
         sqlConn.Open()
-        cmd.Parameters.AddWithValue("@f1", Request.QueryString("ID"))
-        cmd.Parameters.AddWithValue("@f2", ddl_catagories.SelectedValue)
-        cmd.ExecuteNonQuery()
-
-
+        Try
+            cmd.Parameters.AddWithValue("@f1", Request.QueryString("ID"))
+            cmd.Parameters.AddWithValue("@f2", ddl_catagories.SelectedValue)
+            cmd.ExecuteNonQuery()
+        Finally
+            sqlConn.Close()
+            cmd.Dispose()
+            sqlConn.Dispose()
+        End Try
     End Sub
 End Class

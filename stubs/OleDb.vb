@@ -64,5 +64,9 @@ Namespace Global.System.Data.OleDb
                 Return Inner.HasRows
             End Get
         End Property
+
+        Public Sub Close()
+            Inner.Close()
+        End Sub
     End Class
 End Namespace
