@@ -8,8 +8,10 @@ Public Class AddProject
     Protected Sub btn_Submit_Click(sender As Object, e As EventArgs) Handles btn_Submit.Click
         Dim suffix As String = CStr(getSuffix(fu_Preview.FileName))
         Dim generated_fn As String = System.Guid.NewGuid().ToString() & "." & suffix
+        Dim preview As Object = DBNull.Value
         If fu_Preview.HasFile AndAlso isPictureSuffix(suffix) Then
             fu_Preview.SaveAs(Server.MapPath("Pictures") & "/" & generated_fn)
+            preview = "Pictures/" & generated_fn
         End If
 
         'Connect to DataBase
@@ -24,14 +26,16 @@ Public Class AddProject
         cmd.Parameters.AddWithValue("@f5", ddl_Costs.SelectedValue)
         cmd.Parameters.AddWithValue("@f6", ddl_Durations.SelectedValue)
         cmd.Parameters.AddWithValue("@f7", txtBox_Instructions.Text)
-        cmd.Parameters.AddWithValue("@f8", "Pictures/" & generated_fn)
+        cmd.Parameters.AddWithValue("@f8", preview)
 
         cnSQl.Open()
-        cmd.ExecuteNonQuery()
-
-        cnSQl.Close()
-        cmd.Dispose()
-        cnSQl.Dispose()
+        Try
+            cmd.ExecuteNonQuery()
+        Finally
+            cnSQl.Close()
+            cmd.Dispose()
+            cnSQl.Dispose()
+        End Try
 
         Response.Redirect("list.aspx")
     End Sub

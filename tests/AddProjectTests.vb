@@ -23,7 +23,7 @@ Public Class AddProjectTests
         visitor.AddProject(title, "notes.txt", {110, 111, 116, 101, 115})
         Dim row = Site.Rows("SELECT Author, Preview FROM Project WHERE Title = @p0", title).Single().Split("|"c)
         Assert.Equal("bob", row(0))
-        Assert.EndsWith(".txt", row(1))
-        Assert.False(File.Exists(Path.Combine(Site.Root, "src", row(1))))
+        Assert.Equal("", row(1))
+        Assert.Empty(Directory.GetFiles(Path.Combine(Site.Root, "src", "Pictures"), "*.txt"))
     End Sub
 End Class
