@@ -6,7 +6,7 @@ Public Class AddProject
     Inherits System.Web.UI.Page
 
     Protected Sub btn_Submit_Click(sender As Object, e As EventArgs) Handles btn_Submit.Click
-        Dim suffix As String = CStr(getSuffix(fu_Preview.FileName))
+        Dim suffix As String = getSuffix(fu_Preview.FileName)
         Dim generated_fn As String = System.Guid.NewGuid().ToString() & "." & suffix
         Dim preview As Object = DBNull.Value
         If fu_Preview.HasFile AndAlso isPictureSuffix(suffix) Then
@@ -42,10 +42,8 @@ Public Class AddProject
 
     Function getSuffix(fn As String)
         Dim arr() As String
-        Dim toReturn As String
         arr = fn.Split(".")
-        toReturn = arr(arr.Length - 1)
-        Return toReturn
+        Return arr(arr.Length - 1)
     End Function
 
     Private Function isPictureSuffix(suffix As String) As Boolean
