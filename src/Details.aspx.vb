@@ -110,9 +110,9 @@ Public Class Detail
 
     Protected Sub btn_catagory_Click(sender As Object, e As EventArgs) Handles btn_catagory.Click
         'insert project_ID and seleted Catagory into table link_projectcatagories
-        Dim catagory As String = "INSERT INTO Link_ProjectCatagories (Project_fkID, Catagories_fkID) VALUES (@f1, @f2)"
+        Dim insert As String = "INSERT INTO Link_ProjectCatagories (Project_fkID, Catagories_fkID) VALUES (@f1, @f2)"
         Dim sqlConn As New OleDb.OleDbConnection(System.Configuration.ConfigurationManager.ConnectionStrings("ArduinoPlaygroundConnectionString").ConnectionString)
-        Dim cmd As New OleDb.OleDbCommand(catagory, sqlConn)
+        Dim cmd As New OleDb.OleDbCommand(insert, sqlConn)
         sqlConn.Open()
         Try
             cmd.Parameters.AddWithValue("@f1", Request.QueryString("ID"))
